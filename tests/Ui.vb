@@ -4,10 +4,10 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs the tests on one UI thread, as the program runs, so that My.Forms serves the same default
+''' Runs the tests on one UI thread, as the program runs and with its handler of Application.Idle, so that My.Forms serves the same default
 ''' instances to the tests and to the program's own code. The working folder is made fresh once, behind
 ''' the licence check: it holds the licence marker, pass.dat (no first start), and cfgAPI.txt naming the
-''' amount file monto.txt, so Agregar Monto asks nothing.
+''' amount file monto.txt, so Agregar Monto asks nothing, and a price list.
 ''' </summary>
 Friend Module Ui
     Friend ReadOnly Folder As String = MakeFolder()
@@ -22,6 +22,7 @@ Friend Module Ui
         File.WriteAllText("pass.dat", "12345678K" & vbLf & "clave" & vbLf)
         File.WriteAllText("cfgAPI.txt", "monto.txt" & vbLf & "1" & vbLf)
         File.WriteAllText("monto.txt", "1500" & vbLf)
+        File.WriteAllLines("ListaPrecios.txt", {"c0001 Pan blanco 500", "c0002 Leche entera 900", "x9 Pan integral 700"})
         Environment.SetEnvironmentVariable("STUB_LOG", Path.Combine(work, "stubs.log"))
         Return work
     End Function
@@ -32,6 +33,7 @@ Friend Module Ui
         Dim thread As New Thread(Sub()
                                      uiContext = New WindowsFormsSynchronizationContext()
                                      SynchronizationContext.SetSynchronizationContext(uiContext)
+                                     AddHandler Application.Idle, AddressOf Global.VelbeFen.My.MyApplication.EnableUsableForms
                                      ready.Set()
                                      Application.Run()
                                  End Sub)

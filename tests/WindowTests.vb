@@ -63,7 +63,6 @@ Public Class WindowTests
     <Fact>
     Public Sub ValeBuildsTheDetailFromThePriceListAndSendsItToTheMainWindow()
         Ui.Run(Sub()
-                   File.WriteAllLines("ListaPrecios.txt", {"c0001 Pan blanco 500", "c0002 Leche entera 900", "x9 Pan integral 700"})
                    Dim vale = Global.VelbeFen.My.MyProject.Forms.Vale
                    vale.Show()
                    vale.TBusk.Text = "C0001"
@@ -89,6 +88,30 @@ Public Class WindowTests
                    Assert.Contains("<tr><td>Pan integral  1 x 700 <td align=right> 700</table><br>Total $ 700", MainWindow().htmDetail.Text)
                    Assert.Equal("700", MainWindow().bMonto.Tag)
                    Assert.False(vale.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ImpValeWritesTheVoucherBeforePrintingIt()
+        Ui.Run(Sub()
+                   Dim main = MainWindow()
+                   ' Runs inside Agregar Detalle's modal dialog once it can be used, as a person would use it.
+                   Dim vale = Global.VelbeFen.My.MyProject.Forms.Vale
+                   Dim person As New Timer With {.Interval = 100}
+                   AddHandler person.Tick, Sub()
+                                               If Not (vale.Visible AndAlso vale.ImpValeFake.CanSelect) Then Return
+                                               person.Stop()
+                                               vale.TBusk.Text = "c0002"
+                                               PressEnter(vale.TBusk)
+                                               vale.ImpValeFake.PerformClick()
+                                           End Sub
+                   person.Start()
+                   Dim printing = Record.Exception(Sub() main.AgregaDetalle.PerformClick())
+                   Assert.IsType(Of NotImplementedException)(printing) ' Mono's WebBrowser.Print: Windows only
+                   Assert.Equal("x", main.ImpVale.Text)
+                   Dim voucher = File.ReadAllText("LastBol.htm")
+                   Assert.Contains("<b>VALE - No válido como Boleta</b>", voucher)
+                   Assert.Contains("<tr><td>Leche entera  1 x 900 <td align=right> 900</table><br>Total $ 900", voucher)
                End Sub)
     End Sub
 
