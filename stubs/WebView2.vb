@@ -25,7 +25,7 @@ Namespace Microsoft.Web.WebView2.Core
     Public Class CoreWebView2
         Private ReadOnly _owner As WinForms.WebView2
         Private ReadOnly _context As IBrowsingContext
-        Friend Focused As IElement
+        Private Focused As IElement
 
         Friend Sub New(owner As WinForms.WebView2)
             _owner = owner
