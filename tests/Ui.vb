@@ -4,10 +4,10 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs the tests on one UI thread, as the program runs and with its handler of Application.Idle, so that My.Forms serves the same default
-''' instances to the tests and to the program's own code. The working folder is made fresh once, behind
-''' the licence check: it holds the licence marker, pass.dat (no first start), and cfgAPI.txt naming the
-''' amount file monto.txt, so Agregar Monto asks nothing, and a price list.
+''' Runs the tests on one UI thread, as the program runs and with its handler of Application.Idle, so that
+''' My.Forms serves the same default instances to the tests and to the program's own code. The working
+''' folder is made fresh once, behind the licence check: it holds the licence marker, pass.dat (no first
+''' start), a price list, and cfgAPI.txt naming the amount file monto.txt, so Agregar Monto asks nothing.
 ''' </summary>
 Friend Module Ui
     Friend ReadOnly Folder As String = MakeFolder()
