@@ -8,7 +8,7 @@ Public Class MainCFG
         SR.Close()
         SR = New StreamReader("pass.dat", System.Text.Encoding.UTF8)
         Me.cfgUser.Text = SR.ReadLine
-        Me.cfgPass.Text = SR.ReadLine
+        Me.cfgPass.Text = Clave(SR.ReadLine)
         SR.Close()
         Dim tmpControls As String
         SR = New StreamReader("cfgMainControls.txt", System.Text.Encoding.UTF8)
@@ -33,7 +33,7 @@ Public Class MainCFG
         Me.cfgUser.Text = Me.cfgUser.Text.Replace("-", "")
         Me.cfgUser.Text = Me.cfgUser.Text.ToUpper()
         SW.WriteLine(Me.cfgUser.Text)
-        SW.WriteLine(Me.cfgPass.Text)
+        SW.WriteLine(Convert.ToBase64String(ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(Me.cfgPass.Text), Nothing, DataProtectionScope.CurrentUser)))
         SW.Close()
 
         Dim tmpControls As String
@@ -48,6 +48,18 @@ Public Class MainCFG
         SW.Close()
         Me.Close()
     End Sub
+
+    ''' <summary>
+    ''' The clave is saved protected for the Windows user. A line that does not unprotect, such as the "000" of a
+    ''' first start or a clave saved before in plain text, is taken as it stands.
+    ''' </summary>
+    Friend Shared Function Clave(ByVal Line As String) As String
+        Try
+            Return System.Text.Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(Line), Nothing, DataProtectionScope.CurrentUser))
+        Catch ex As Exception
+            Return Line
+        End Try
+    End Function
 
     Private Sub cfgLogo_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles cfgLogo.LinkClicked
         Dim op As New OpenFileDialog

@@ -47,15 +47,16 @@ Public Class Vale
         ' Price list lines are space-separated. The first word is skipped, the middle words form
         ' the description and the last word is the unit price. For example, "A12 Pan blanco 500"
         ' with quantity 2 gives "Pan blanco  2 x 500 $ 1000".
-        y = Detalle.Text.Split(" ")
+        y = Detalle.Text.Trim.Split(" ")
         x = y(0)
         z = ""
         For t As Integer = 1 To y.Length - 2
             z = z + y(t) + " "
         Next
         Vd = y(y.Length - 1)
-        ' Sumar and ImprimeVale split each line on "$", so the description must not contain "$".
-        Compra.Items.Add(z & " " & xPor.Text & " x " & Vd & " $ " & CDbl(Vd) * Val(xPor.Text))
+        ' Dots in the price group thousands. Sumar and ImprimeVale take the amount after the last "$", so
+        ' the description may contain "$".
+        Compra.Items.Add(z & " " & xPor.Text & " x " & Vd & " $ " & Val(Vd.Replace(".", "")) * Val(xPor.Text))
         Sumar()
     End Sub
 
@@ -66,7 +67,7 @@ Public Class Vale
             If InStr(c.ToString, "$") <> 0 Then
                 Dim k As String()
                 k = c.ToString.Split("$")
-                mTotal = mTotal + Val(k(1).Trim)
+                mTotal = mTotal + Val(k(k.Length - 1).Trim)
             End If
         Next
         Total.Text = mTotal
@@ -89,7 +90,7 @@ Public Class Vale
         htm &= "<tr><td bgcolor=lightgray>Detalle<td bgcolor=lightgray>Precio"
         For Each o In Compra.Items
             j = o.ToString.Split("$")
-            htm &= "<tr><td>" & j(0) & "<td align=right>" & j(1)
+            htm &= "<tr><td>" & String.Join("$", j, 0, j.Length - 1) & "<td align=right>" & j(j.Length - 1)
         Next
         htm &= "</table><br>"
         htm &= "Total $ " & Format(Val(Total.Text), "#,#") & "<br><br>"
@@ -114,8 +115,8 @@ Public Class Vale
         iTexto = InputBox("Texto a aplicar...",, "Generico")
         If iTexto = "" Then Exit Sub
         iPrecio = InputBox("Valor a aplicar...")
-        ' Val gives 0 for an empty or non-numeric price.
-        Compra.Items.Add(iTexto & " $ " & Val(iPrecio))
+        ' Dots group thousands. Val gives 0 for an empty or non-numeric price.
+        Compra.Items.Add(iTexto & " $ " & Val(iPrecio.Replace(".", "")))
         Sumar()
     End Sub
 

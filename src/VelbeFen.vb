@@ -22,7 +22,7 @@ Public Class VelbeFen
         Dim StrFile As IO.StreamReader
         StrFile = New StreamReader("pass.dat", System.Text.Encoding.UTF8)
         Dim MyRut As String = StrFile.ReadLine
-        Dim MyPass As String = StrFile.ReadLine
+        Dim MyPass As String = MainCFG.Clave(StrFile.ReadLine)
         StrFile.Close()
 
         ' SendKeys types into whichever control has focus. The order of focus, paste and Tab
@@ -43,6 +43,9 @@ Public Class VelbeFen
         SendKeys.Send("{TAB}")
         SendKeys.Send("{TAB}")
         SendKeys.Send("{ENTER}")
+        ' The keys above are taken during this pause; then the clave is taken off the clipboard.
+        xTime(1)
+        Clipboard.Clear()
 
         bEntrar.Visible = False
         TimerWeb.Enabled = True
@@ -354,8 +357,8 @@ Public Class VelbeFen
         qrCodeEncoder.QRCodeVersion = 0
         ImgQR.Image = qrCodeEncoder.Encode(Tx, Encoding.UTF8)
 
-        ' qr.png, LastBol.htm and its <img src='qr.png'> all use relative paths. The image only
-        ' shows when the working directory is the folder that holds LastBol.htm.
+        ' qr.png, LastBol.htm and its <img src='qr.png'> all use relative paths, so both files are
+        ' written to, and LastBol.htm is loaded from, the working directory.
         Dim FileNM As String = "qr.png"
         If FileNM <> "" Then
             ImgQR.Image.Save(FileNM, System.Drawing.Imaging.ImageFormat.Png)
@@ -422,7 +425,8 @@ Public Class VelbeFen
 
         Dim findPDF As Integer
         findPDF = InStr(UinPDF, ".pdf")
-        If findPDF > 0 Then
+        ' A .pdf link elsewhere is not the receipt's, and gives an empty QR code as no link does.
+        If findPDF > 0 AndAlso InStr(UinPDF, "https://eboleta.s3.amazonaws.com/prod/pdf") > 0 Then
             findPDF = InStr(UinPDF, "https://eboleta.s3.amazonaws.com/prod/pdf")
             UinPDF = Mid(UinPDF, findPDF)
             Dim EndPDF As Integer = InStr(UinPDF, Chr(34))
@@ -450,7 +454,7 @@ Public Class VelbeFen
         ' wait.
         WPrint.Navigate("About:blank")
 
-        WPrint.Navigate(Application.StartupPath & "\LastBol.htm" & "?NUM=" & xNum.Text.Replace("Folio", ""))
+        WPrint.Navigate(CurDir() & "\LastBol.htm" & "?NUM=" & xNum.Text.Replace("Folio", ""))
         ' The detail is cleared so it prints only once.
         htmDetail.Text = ""
         xTime(1)
@@ -498,7 +502,7 @@ Public Class VelbeFen
         fileReader.Close()
         WPrint.Navigate("About:blank")
 
-        WPrint.Navigate(Application.StartupPath & "\LastBol.htm" & "?NUM=" & xNum.Text.Replace("Folio", ""))
+        WPrint.Navigate(CurDir() & "\LastBol.htm" & "?NUM=" & xNum.Text.Replace("Folio", ""))
         htmDetail.Text = ""
         xTime(1)
 
@@ -538,13 +542,13 @@ Public Class VelbeFen
             MyMonto = Val(bMonto.Tag)
         End If
 
-        ' Amounts may be typed as a sum: "1000+500" gives 1500. A non-numeric part adds 0, so an
-        ' empty or cancelled InputBox gives a total of 0.
+        ' Amounts may be typed as a sum: "1000+500" gives 1500, and dots group thousands: "1.500"
+        ' gives 1500. A non-numeric part adds 0, so an empty or cancelled InputBox gives a total of 0.
         Dim MontoItems As String() = MyMonto.Split("+")
         Dim INX As Integer
         Dim Total As Long
         For INX = 0 To MontoItems.Count - 1
-            Total += Val(MontoItems(INX))
+            Total += Val(MontoItems(INX).Replace(".", ""))
         Next
         Dim CodeM As String = CStr(Total)
         Dim LenM As Integer = Len(CodeM)
@@ -594,7 +598,7 @@ Public Class VelbeFen
 
     Private Async Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Await eBol.CoreWebView2.ExecuteScriptAsync("document.getElementsByTagName('SELECT')[0].value = '11111111-1';")
-        Await eBol.CoreWebView2.ExecuteScriptAsync("document.getElementsByTagName('SELECT')[0].change();")
+        Await eBol.CoreWebView2.ExecuteScriptAsync("document.getElementsByTagName('SELECT')[0].dispatchEvent(new Event('change'));")
     End Sub
 
     Private Async Sub vertip()
@@ -649,7 +653,7 @@ Public Class VelbeFen
         MainCode = MainCode.Replace("&amp;", "&")
         MainCode = MainCode.Replace("\", "")
         Dim Find As Integer = InStr(MainCode, ".pdf")
-        If Find > 0 Then
+        If Find > 0 AndAlso InStr(MainCode, "https://eboleta.s3.amazonaws.com/prod/pdf") > 0 Then
 
             Find = InStr(MainCode, "https://eboleta.s3.amazonaws.com/prod/pdf")
             MainCode = Mid(MainCode, Find)

@@ -29,6 +29,10 @@ Public Class PortalTests
     Public Sub EntrarClaveTypesTheLoginFromPassDat()
         Ui.Run(Sub()
                    Dim main = MainWindow()
+                   ' Saved again by the settings dialog, so the clave in pass.dat is the protected one.
+                   Dim settings = Global.VelbeFen.My.MyProject.Forms.MainCFG
+                   settings.Show()
+                   settings.OK.PerformClick()
                    main.bInicio.PerformClick()
                    Assert.True(main.bEntrar.Visible)
                    Assert.Equal("false", Script(main, "document.getElementById('login').hidden"))
@@ -39,6 +43,7 @@ Public Class PortalTests
                    WaitFor(Function() Script(main, "document.getElementById('login').hidden") = "true")
                    Assert.Equal("""12345678K""", Script(main, "document.getElementById('rut').value"))
                    Assert.Equal("""clave""", Script(main, "document.getElementById('clave').value"))
+                   Assert.Equal("", Clipboard.GetText())
                End Sub)
     End Sub
 
@@ -50,6 +55,18 @@ Public Class PortalTests
                    main.bMonto.PerformClick()
                    Assert.Equal("""$ 1.500""", Script(main, "document.getElementById('monto').textContent"))
                    WaitFor(Function() main.xMon.Text = "$ " & Format(1500, "#,#"))
+
+                   ' Typed with dots, as amounts in pesos are written, when no amount file is set.
+                   Script(main, "document.getElementById('borrar').click();")
+                   main.xApiFile.Tag = "0"
+                   main.bMonto.Tag = ""
+                   Try
+                       Answer("1.000+1.500")
+                       main.bMonto.PerformClick()
+                   Finally
+                       main.xApiFile.Tag = "1"
+                   End Try
+                   Assert.Equal("""$ 2.500""", Script(main, "document.getElementById('monto').textContent"))
                End Sub)
     End Sub
 
@@ -74,6 +91,13 @@ Public Class PortalTests
                    Dim folio = Issued(main)
                    main.vPDF.PerformClick()
                    WaitFor(Function() StubLog().Contains("explorer.exe (stand-in): asked to open https://eboleta.s3.amazonaws.com/prod/pdf/boleta_folio" & folio & ".pdf"))
+
+                   ' A .pdf link elsewhere is not the receipt's.
+                   Script(main, "document.querySelector('#resultado a').href = 'https://www.sii.cl/manual.pdf';")
+                   Dim boxes = Answer("")
+                   main.vPDF.PerformClick()
+                   WaitFor(Function() boxes.Count = 1)
+                   Assert.DoesNotContain("manual.pdf", StubLog())
                End Sub)
     End Sub
 
@@ -98,6 +122,12 @@ Public Class PortalTests
                    Using qr As New Bitmap("qr.png")
                        Assert.Equal("https://eboleta.s3.amazonaws.com/prod/pdf/boleta_folio" & folio & ".pdf", New ZXing.BarcodeReader().Decode(qr).Text)
                    End Using
+
+                   ' A .pdf link elsewhere is not the receipt's: the copy is still written.
+                   Script(main, "document.querySelector('#resultado a').href = 'https://www.sii.cl/manual.pdf';")
+                   File.Delete("LastBol.htm")
+                   main.bCopy.PerformClick()
+                   Assert.True(File.Exists("LastBol.htm"))
                End Sub)
     End Sub
 

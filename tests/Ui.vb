@@ -22,7 +22,7 @@ Friend Module Ui
         File.WriteAllText("pass.dat", "12345678K" & vbLf & "clave" & vbLf)
         File.WriteAllText("cfgAPI.txt", "monto.txt" & vbLf & "1" & vbLf)
         File.WriteAllText("monto.txt", "1500" & vbLf)
-        File.WriteAllLines("ListaPrecios.txt", {"c0001 Pan blanco 500", "c0002 Leche entera 900", "x9 Pan integral 700"})
+        File.WriteAllLines("ListaPrecios.txt", {"c0001 Pan blanco 500", "c0002 Leche entera 900", "x9 Pan integral 700", "z7 Queso 1.200 "})
         Environment.SetEnvironmentVariable("STUB_LOG", Path.Combine(work, "stubs.log"))
         Return work
     End Function
@@ -72,6 +72,26 @@ Friend Module Ui
         Dim main = Global.VelbeFen.My.MyProject.Forms.VelbeFen
         If Not main.Visible Then main.Show()
         Return main
+    End Function
+
+    ''' <summary>
+    ''' Answers the program's next input or message boxes in turn, as a person would: types each answer (none for
+    ''' a message box) and presses OK. Gives the titles of the boxes answered so far.
+    ''' </summary>
+    Friend Function Answer(ParamArray answers As String()) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim person As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler person.Tick, Sub()
+                                    Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Assembly IsNot GetType(Global.VelbeFen.VelbeFen).Assembly)
+                                    If box Is Nothing Then Return
+                                    Dim typed = box.Controls.OfType(Of TextBox)().FirstOrDefault()
+                                    If typed IsNot Nothing Then typed.Text = answers(seen.Count)
+                                    seen.Add(box.Text)
+                                    If seen.Count = answers.Length Then person.Stop()
+                                    CType(box.AcceptButton, Button).PerformClick()
+                                End Sub
+        person.Start()
+        Return seen
     End Function
 
     Friend Function Script(main As Global.VelbeFen.VelbeFen, code As String) As String

@@ -45,7 +45,9 @@ Public Class WindowTests
                    settings.cfgPDF.Checked = True
                    settings.cfgService.Checked = False
                    settings.OK.PerformClick()
-                   Assert.Equal({"12345678K", "clave"}, File.ReadAllLines("pass.dat"))
+                   Dim saved = File.ReadAllLines("pass.dat")
+                   Assert.Equal("12345678K", saved(0))
+                   Assert.DoesNotContain("clave", saved(1))
                    Assert.Equal(";Vale=S;PDF=S;", File.ReadAllLines("cfgMainControls.txt")(0))
                    Assert.Equal("Almacen Sur", File.ReadAllText("membrete.txt"))
 
@@ -53,6 +55,7 @@ Public Class WindowTests
                    Assert.NotSame(settings, again)
                    again.Show()
                    Assert.Equal("12345678K", again.cfgUser.Text)
+                   Assert.Equal("clave", again.cfgPass.Text)
                    Assert.Equal("Almacen Sur", again.cfgMembrete.Text)
                    Assert.True(again.cfgVale.Checked AndAlso again.cfgPDF.Checked)
                    Assert.False(again.cfgService.Checked)
@@ -79,14 +82,23 @@ Public Class WindowTests
                    Assert.Equal("Pan integral  1 x 700 $ 700", vale.Compra.Items(1))
                    Assert.Equal("1700", vale.Total.Text)
 
+                   ' A price with dots and a space after it, and a free line whose text holds "$".
+                   vale.TBusk.Text = "z7"
+                   PressEnter(vale.TBusk)
+                   Assert.Equal("Queso  1 x 1.200 $ 1200", vale.Compra.Items(2))
+                   Answer("Pack $5", "1.500")
+                   vale.Textor.PerformClick()
+                   Assert.Equal("Pack $5 $ 1500", vale.Compra.Items(3))
+                   Assert.Equal("4400", vale.Total.Text)
+
                    vale.Compra.SelectedIndex = 0
                    vale.Quita.PerformClick()
-                   Assert.Equal(1, vale.Compra.Items.Count)
-                   Assert.Equal("700", vale.Total.Text)
+                   Assert.Equal(3, vale.Compra.Items.Count)
+                   Assert.Equal("3400", vale.Total.Text)
 
                    vale.ImprimeVale.PerformClick()
-                   Assert.Contains("<tr><td>Pan integral  1 x 700 <td align=right> 700</table><br>Total $ 700", MainWindow().htmDetail.Text)
-                   Assert.Equal("700", MainWindow().bMonto.Tag)
+                   Assert.Contains("<tr><td>Pan integral  1 x 700 <td align=right> 700<tr><td>Queso  1 x 1.200 <td align=right> 1200<tr><td>Pack $5 <td align=right> 1500</table><br>Total $ " & Format(3400, "#,#"), MainWindow().htmDetail.Text)
+                   Assert.Equal("3400", MainWindow().bMonto.Tag)
                    Assert.False(vale.Visible)
                End Sub)
     End Sub
@@ -123,7 +135,7 @@ Public Class WindowTests
                    service.Show()
                    Assert.Equal("Rut: ", service.xTexto.Text)
                    service.xTexto.Text = "Rut: 1-9" & vbCrLf & "Nombre: Ana"
-                   service.Total.Text = "15000abc"
+                   service.Total.Text = "15.000abc"
                    service.ImprimeVale.PerformClick()
                    Assert.Contains("<tr><td>Rut: 1-9<br>Nombre: Ana</table>", MainWindow().htmDetail.Text)
                    Assert.Equal("15000", MainWindow().bMonto.Tag)
