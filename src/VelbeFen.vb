@@ -350,7 +350,7 @@ Public Class VelbeFen
     Private Sub GenerarQR(ByVal Tx As String)
         Dim qrCodeEncoder As New QRCodeEncoder()
         qrCodeEncoder.QRCodeEncodeMode = QRCodeEncoder.ENCODE_MODE.BYTE
-        qrCodeEncoder.QRCodeScale = Integer.Parse(3)
+        qrCodeEncoder.QRCodeScale = 3
         qrCodeEncoder.QRCodeErrorCorrect = QRCodeEncoder.ERROR_CORRECTION.H
         ' Version 0 lets the encoder pick the smallest symbol that fits. Scale 3 draws each module
         ' as 3 pixels.
@@ -359,10 +359,7 @@ Public Class VelbeFen
 
         ' qr.png, LastBol.htm and its <img src='qr.png'> all use relative paths, so both files are
         ' written to, and LastBol.htm is loaded from, the working directory.
-        Dim FileNM As String = "qr.png"
-        If FileNM <> "" Then
-            ImgQR.Image.Save(FileNM, System.Drawing.Imaging.ImageFormat.Png)
-        End If
+        ImgQR.Image.Save("qr.png", System.Drawing.Imaging.ImageFormat.Png)
 
     End Sub
     '---------------------------------------------------------------
@@ -436,12 +433,9 @@ Public Class VelbeFen
         GenerarQR(PDFfile)
 
         '-----------
-        Dim retPrint As String
-
         ' A new PrinterSettings reports the current default printer. It is saved here so it can be
         ' put back after printing.
-        Dim FULVV As New PrinterSettings
-        retPrint = FULVV.PrinterName
+        Dim retPrint As String = New PrinterSettings().PrinterName
 
         SetDefaultPrinter(xPrinter.Text)
 
@@ -489,8 +483,6 @@ Public Class VelbeFen
         ' The time is captured once, so the voucher and its CSV log line show the same timestamp.
         Dim DTS As String = Date.Now
         MyHtml &= "Fecha: <b>" & DTS & "</b><br>"
-
-        Dim MonTot As Single = Val(xMon.Text.Replace(".", "").Replace(",", "").Replace(" ", "").Replace("$", ""))
 
         MyHtml &= "<b>VALE - No válido como Boleta</b><br>"
 
@@ -558,15 +550,12 @@ Public Class VelbeFen
             ' Each digit of the total is entered by clicking every page button whose inner HTML
             ' holds that digit with a space on each side; a match at index 0 is skipped by "> 0".
             ' Each click is awaited, so a total of 1500 clicks 1, 5, 0, 0 in that order.
-            Dim Resp As String = Await eBol.CoreWebView2.ExecuteScriptAsync("var all = document.getElementsByTagName('button'); for(var i = 0, max = all.length; i < max; i++) { var inp = all[i]; if(inp.innerHTML.indexOf(' " & CMD & " ') > 0){inp.click();} }")
+            Await eBol.CoreWebView2.ExecuteScriptAsync("var all = document.getElementsByTagName('button'); for(var i = 0, max = all.length; i < max; i++) { var inp = all[i]; if(inp.innerHTML.indexOf(' " & CMD & " ') > 0){inp.click();} }")
         Next
     End Sub
 
     Private Sub cfgPrint_Click(sender As Object, e As EventArgs) Handles cfgPrint.Click
-        Dim retPrint As String
-
-        Dim FULVV As New PrinterSettings
-        retPrint = FULVV.PrinterName
+        Dim retPrint As String = New PrinterSettings().PrinterName
 
         'Set XP defautl printer
         SetDefaultPrinter(xPrinter.Text)
