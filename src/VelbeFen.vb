@@ -141,11 +141,11 @@ Public Class VelbeFen
         Dim StrFile As IO.StreamReader
 
         If File.Exists("cfgAPI.txt") = True Then
-            Dim xStr As IO.StreamReader
-            xStr = New StreamReader("cfgAPI.txt", System.Text.Encoding.UTF8)
-            xApiFile.Text = xStr.ReadLine
-            xApiFile.Tag = xStr.ReadLine
-            xStr.Close()
+            Dim strApi As IO.StreamReader
+            strApi = New StreamReader("cfgAPI.txt", System.Text.Encoding.UTF8)
+            xApiFile.Text = strApi.ReadLine
+            xApiFile.Tag = strApi.ReadLine
+            strApi.Close()
         End If
 
         If MustSetup = "OK" Then
@@ -161,15 +161,15 @@ Public Class VelbeFen
         cfgMembrete.Text &= StrFile.ReadToEnd  'Invisibles para las boletas
         StrFile.Close()
 
-        Dim strMem As IO.StreamReader
-        strMem = New StreamReader("cfgPrintPreview.txt", System.Text.Encoding.UTF8)
-        cfgPrintPreview.Text = strMem.ReadLine
-        strMem.Close()
+        Dim strPreview As IO.StreamReader
+        strPreview = New StreamReader("cfgPrintPreview.txt", System.Text.Encoding.UTF8)
+        cfgPrintPreview.Text = strPreview.ReadLine
+        strPreview.Close()
 
-        Dim StrLic As IO.StreamReader
-        StrLic = New StreamReader("cfgMainControls.txt", System.Text.Encoding.UTF8)
-        Dim MainControls As String = StrLic.ReadToEnd
-        StrLic.Close()
+        Dim strControls As IO.StreamReader
+        strControls = New StreamReader("cfgMainControls.txt", System.Text.Encoding.UTF8)
+        Dim MainControls As String = strControls.ReadToEnd
+        strControls.Close()
 
         ' Flags are matched as exact substrings, including case and the trailing semicolon.
         If InStr(MainControls, "Vale=S;") > 0 Then
@@ -377,10 +377,10 @@ Public Class VelbeFen
         ' is printed in bold.
         cfgMembrete.Text = cfgMembrete.Text.Replace(vbLf, "")
         Dim Membrete As String() = cfgMembrete.Text.Split(vbCrLf)
-        Dim CYou As Integer
+        Dim LineNumber As Integer
         For Each Line As String In Membrete
-            CYou += 1
-            If CYou = 1 Then
+            LineNumber += 1
+            If LineNumber = 1 Then
                 MyHtml &= "<b>" & Line & "</b><br>"
             Else
                 MyHtml &= Line & "<br>"
@@ -415,19 +415,19 @@ Public Class VelbeFen
 
         ' ExecuteScriptAsync returns the HTML as a JSON string, so quotes arrive as \". Removing
         ' the backslashes leaves a bare quote, which is what ends the PDF link below.
-        Dim UinPDF As String = Await eBol.CoreWebView2.ExecuteScriptAsync("document.documentElement.innerHTML")
-        UinPDF = UinPDF.Replace("&amp;", "&")
-        UinPDF = UinPDF.Replace("\", "")
+        Dim PageHtml As String = Await eBol.CoreWebView2.ExecuteScriptAsync("document.documentElement.innerHTML")
+        PageHtml = PageHtml.Replace("&amp;", "&")
+        PageHtml = PageHtml.Replace("\", "")
         Dim PDFfile As String = ""
 
         Dim findPDF As Integer
-        findPDF = InStr(UinPDF, ".pdf")
+        findPDF = InStr(PageHtml, ".pdf")
         ' A .pdf link elsewhere is not the receipt's, and gives an empty QR code as no link does.
-        If findPDF > 0 AndAlso InStr(UinPDF, "https://eboleta.s3.amazonaws.com/prod/pdf") > 0 Then
-            findPDF = InStr(UinPDF, "https://eboleta.s3.amazonaws.com/prod/pdf")
-            UinPDF = Mid(UinPDF, findPDF)
-            Dim EndPDF As Integer = InStr(UinPDF, Chr(34))
-            PDFfile = Mid(UinPDF, 1, EndPDF - 1)
+        If findPDF > 0 AndAlso InStr(PageHtml, "https://eboleta.s3.amazonaws.com/prod/pdf") > 0 Then
+            findPDF = InStr(PageHtml, "https://eboleta.s3.amazonaws.com/prod/pdf")
+            PageHtml = Mid(PageHtml, findPDF)
+            Dim EndPDF As Integer = InStr(PageHtml, Chr(34))
+            PDFfile = Mid(PageHtml, 1, EndPDF - 1)
         End If
 
         GenerarQR(PDFfile)
@@ -439,9 +439,9 @@ Public Class VelbeFen
 
         SetDefaultPrinter(xPrinter.Text)
 
-        Dim fileReader As New System.IO.StreamWriter("LastBol.htm", False, System.Text.Encoding.UTF8)
-        fileReader.Write(MyHtml)
-        fileReader.Close()
+        Dim fileWriter As New System.IO.StreamWriter("LastBol.htm", False, System.Text.Encoding.UTF8)
+        fileWriter.Write(MyHtml)
+        fileWriter.Close()
 
         ' Going to about:blank first, and adding a ?NUM query that changes per receipt, makes
         ' WPrint load the file again. WPrint prints whatever it has loaded after the one-second
@@ -469,10 +469,10 @@ Public Class VelbeFen
 
         cfgMembrete.Text = cfgMembrete.Text.Replace(vbLf, "")
         Dim Membrete As String() = cfgMembrete.Text.Split(vbCrLf)
-        Dim CYou As Integer
+        Dim LineNumber As Integer
         For Each Line As String In Membrete
-            CYou += 1
-            If CYou = 1 Then
+            LineNumber += 1
+            If LineNumber = 1 Then
                 MyHtml &= "<b>" & Line & "</b><br>"
             Else
                 MyHtml &= Line & "<br>"
@@ -481,17 +481,17 @@ Public Class VelbeFen
 
         MyHtml &= "<br>"
         ' The time is captured once, so the voucher and its CSV log line show the same timestamp.
-        Dim DTS As String = Date.Now
-        MyHtml &= "Fecha: <b>" & DTS & "</b><br>"
+        Dim TimeStamp As String = Date.Now
+        MyHtml &= "Fecha: <b>" & TimeStamp & "</b><br>"
 
         MyHtml &= "<b>VALE - No válido como Boleta</b><br>"
 
         MyHtml &= "<br>" & htmDetail.Text
         MyHtml &= "[copia]"
 
-        Dim fileReader As New System.IO.StreamWriter("LastBol.htm", False, System.Text.Encoding.UTF8)
-        fileReader.Write(MyHtml)
-        fileReader.Close()
+        Dim fileWriter As New System.IO.StreamWriter("LastBol.htm", False, System.Text.Encoding.UTF8)
+        fileWriter.Write(MyHtml)
+        fileWriter.Close()
         WPrint.Navigate("About:blank")
 
         WPrint.Navigate(CurDir() & "\LastBol.htm" & "?NUM=" & xNum.Text.Replace("Folio", ""))
@@ -510,10 +510,10 @@ Public Class VelbeFen
 
         ' One CSV file per day is created, and each voucher adds a line to it in the system ANSI
         ' encoding.
-        Dim CLGCSVFILE As String = Environ("UserProfile") & "\Desktop\RegVales\" & "Registro" & "[" & Date.Today.ToString("yyyy-MM-dd") & "].csv"
-        Dim CLGFILEOUT As New StreamWriter(CLGCSVFILE, True, System.Text.Encoding.Default)
-        CLGFILEOUT.WriteLine(DTS & ";" & ImpVale.Tag)
-        CLGFILEOUT.Close()
+        Dim LogCsvFile As String = Environ("UserProfile") & "\Desktop\RegVales\" & "Registro" & "[" & Date.Today.ToString("yyyy-MM-dd") & "].csv"
+        Dim LogWriter As New StreamWriter(LogCsvFile, True, System.Text.Encoding.Default)
+        LogWriter.WriteLine(TimeStamp & ";" & ImpVale.Tag)
+        LogWriter.Close()
 
     End Sub
     Private Async Sub bMonto_Click(sender As Object, e As EventArgs) Handles bMonto.Click
@@ -537,20 +537,20 @@ Public Class VelbeFen
         ' Amounts may be typed as a sum: "1000+500" gives 1500, and dots group thousands: "1.500"
         ' gives 1500. A non-numeric part adds 0, so an empty or cancelled InputBox gives a total of 0.
         Dim MontoItems As String() = MyMonto.Split("+")
-        Dim INX As Integer
+        Dim ItemIndex As Integer
         Dim Total As Long
-        For INX = 0 To MontoItems.Count - 1
-            Total += Val(MontoItems(INX).Replace(".", ""))
+        For ItemIndex = 0 To MontoItems.Count - 1
+            Total += Val(MontoItems(ItemIndex).Replace(".", ""))
         Next
-        Dim CodeM As String = CStr(Total)
-        Dim LenM As Integer = Len(CodeM)
-        Dim MIX As Integer
-        For MIX = 1 To LenM
-            Dim CMD As String = Mid(CodeM, MIX, 1)
+        Dim TotalText As String = CStr(Total)
+        Dim DigitCount As Integer = Len(TotalText)
+        Dim DigitIndex As Integer
+        For DigitIndex = 1 To DigitCount
+            Dim Digit As String = Mid(TotalText, DigitIndex, 1)
             ' Each digit of the total is entered by clicking every page button whose inner HTML
             ' holds that digit with a space on each side; a match at index 0 is skipped by "> 0".
             ' Each click is awaited, so a total of 1500 clicks 1, 5, 0, 0 in that order.
-            Await eBol.CoreWebView2.ExecuteScriptAsync("var all = document.getElementsByTagName('button'); for(var i = 0, max = all.length; i < max; i++) { var inp = all[i]; if(inp.innerHTML.indexOf(' " & CMD & " ') > 0){inp.click();} }")
+            Await eBol.CoreWebView2.ExecuteScriptAsync("var all = document.getElementsByTagName('button'); for(var i = 0, max = all.length; i < max; i++) { var inp = all[i]; if(inp.innerHTML.indexOf(' " & Digit & " ') > 0){inp.click();} }")
         Next
     End Sub
 
