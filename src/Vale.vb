@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Text
 Public Class Vale
-    Dim array As New ArrayList()
+    Dim PriceList As New ArrayList()
     Private Sub Vale_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Compra.Items.Clear()
         Sumar()
@@ -11,7 +11,7 @@ Public Class Vale
         Dim itemText As String
         Do Until archivo.EndOfStream
             itemText = archivo.ReadLine()
-            array.Add(itemText)
+            PriceList.Add(itemText)
         Loop
         archivo.Close()
         Me.Tag = "OK"
@@ -21,16 +21,16 @@ Public Class Vale
         If e.KeyCode <> Keys.Enter Then Exit Sub
         If TBusk.Text = "" Then Exit Sub
         Cinta.Items.Clear()
-        Dim unMatch As Integer
-        For Each Item In array
+        Dim MatchAt As Integer
+        For Each Item In PriceList
             ' A match at position 1 means the line starts with the search text. That line is added
             ' at once and the search stops. Matches further inside a line are listed in Cinta for
             ' picking.
-            unMatch = InStr(Item.ToString.ToUpper, TBusk.Text.ToUpper)
-            If unMatch > 0 Then
-                If unMatch = 1 Then
+            MatchAt = InStr(Item.ToString.ToUpper, TBusk.Text.ToUpper)
+            If MatchAt > 0 Then
+                If MatchAt = 1 Then
                     Detalle.Text = Item
-                    Cutly()
+                    AddPriceLine()
                     Exit For
                 Else
                     Cinta.Items.Add(Item)
@@ -41,33 +41,32 @@ Public Class Vale
         TBusk.Text = ""
     End Sub
 
-    Private Sub Cutly()
-        Dim x, z, Vd As String
-        Dim y As String()
+    Private Sub AddPriceLine()
+        Dim Description, Price As String
+        Dim Words As String()
         ' Price list lines are space-separated. The first word is skipped, the middle words form
         ' the description and the last word is the unit price. For example, "A12 Pan blanco 500"
         ' with quantity 2 gives "Pan blanco  2 x 500 $ 1000".
-        y = Detalle.Text.Trim.Split(" ")
-        x = y(0)
-        z = ""
-        For t As Integer = 1 To y.Length - 2
-            z = z + y(t) + " "
+        Words = Detalle.Text.Trim.Split(" ")
+        Description = ""
+        For t As Integer = 1 To Words.Length - 2
+            Description = Description + Words(t) + " "
         Next
-        Vd = y(y.Length - 1)
+        Price = Words(Words.Length - 1)
         ' Dots in the price group thousands. Sumar and ImprimeVale take the amount after the last "$", so
         ' the description may contain "$".
-        Compra.Items.Add(z & " " & xPor.Text & " x " & Vd & " $ " & Val(Vd.Replace(".", "")) * Val(xPor.Text))
+        Compra.Items.Add(Description & " " & xPor.Text & " x " & Price & " $ " & Val(Price.Replace(".", "")) * Val(xPor.Text))
         Sumar()
     End Sub
 
     Private Sub Sumar()
         ' Line amounts are added into a Long, so fractional prices are rounded.
         Dim mTotal As Long
-        For Each c In Compra.Items
-            If InStr(c.ToString, "$") <> 0 Then
-                Dim k As String()
-                k = c.ToString.Split("$")
-                mTotal = mTotal + Val(k(k.Length - 1).Trim)
+        For Each Item In Compra.Items
+            If InStr(Item.ToString, "$") <> 0 Then
+                Dim Parts As String()
+                Parts = Item.ToString.Split("$")
+                mTotal = mTotal + Val(Parts(Parts.Length - 1).Trim)
             End If
         Next
         Total.Text = mTotal
@@ -80,17 +79,17 @@ Public Class Vale
         If Cinta.SelectedIndex = -1 Then Exit Sub
         Detalle.Text = Cinta.SelectedItem.ToString
         Cinta.Items.Clear()
-        Cutly()
+        AddPriceLine()
     End Sub
 
     Private Sub ImprimeVale_Click(sender As Object, e As EventArgs) Handles ImprimeVale.Click
         Dim htm As String = ""
-        Dim j As String()
+        Dim Parts As String()
         htm &= "<br><table width=100% border=1 cellpadding=0 cellspacing=0>"
         htm &= "<tr><td bgcolor=lightgray>Detalle<td bgcolor=lightgray>Precio"
-        For Each o In Compra.Items
-            j = o.ToString.Split("$")
-            htm &= "<tr><td>" & String.Join("$", j, 0, j.Length - 1) & "<td align=right>" & j(j.Length - 1)
+        For Each Item In Compra.Items
+            Parts = Item.ToString.Split("$")
+            htm &= "<tr><td>" & String.Join("$", Parts, 0, Parts.Length - 1) & "<td align=right>" & Parts(Parts.Length - 1)
         Next
         htm &= "</table><br>"
         htm &= "Total $ " & Format(Val(Total.Text), "#,#") & "<br><br>"
@@ -102,8 +101,8 @@ Public Class Vale
     End Sub
 
     Private Sub Lista_Click(sender As Object, e As EventArgs) Handles Lista.Click
-        Dim x As Integer = MsgBox("Salir para confeccionar la Lista de Precios?", vbInformation + vbYesNo + vbDefaultButton2)
-        If x = vbYes Then
+        Dim Answer As Integer = MsgBox("Salir para confeccionar la Lista de Precios?", vbInformation + vbYesNo + vbDefaultButton2)
+        If Answer = vbYes Then
             ' End quits the whole program, so the edited list is read again on the next start.
             Shell("Notepad ListaPrecios.txt", vbNormalFocus)
             End
@@ -121,14 +120,14 @@ Public Class Vale
     End Sub
 
     Private Sub Quita_Click(sender As Object, e As EventArgs) Handles Quita.Click
-        Dim x As Integer = Compra.SelectedIndex
+        Dim Selected As Integer = Compra.SelectedIndex
         If Compra.SelectedIndex = -1 Then Exit Sub
         Compra.Items.RemoveAt(Compra.SelectedIndex)
         Sumar()
         ' When the last line is removed, reselecting the same index is out of range, and that
         ' error is ignored.
         On Error Resume Next
-        Compra.SelectedIndex = x
+        Compra.SelectedIndex = Selected
     End Sub
 
     Private Sub xPor_Click(sender As Object, e As EventArgs) Handles xPor.Click
